@@ -1073,7 +1073,7 @@ Namespace ASP
             ctrl.CssClass = "stLink"
             ctrl.CausesValidation = False
             Dim parser As IParserAccessor = ctrl
-            parser.AddParsedSubObject(New LiteralControl("Add Seleced Hosts"))
+            parser.AddParsedSubObject(New LiteralControl("Add Selected Hosts"))
             Return ctrl
         End Function
 
