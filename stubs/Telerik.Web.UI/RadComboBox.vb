@@ -66,17 +66,11 @@ Namespace Telerik.Web.UI
     Public Class RadComboBoxSelectedIndexChangedEventArgs
         Inherits EventArgs
 
-        Public Sub New(ByVal text As String, ByVal oldText As String, ByVal value As String, ByVal oldValue As String)
-            Me.Text = text
-            Me.OldText = oldText
+        Public Sub New(ByVal value As String)
             Me.Value = value
-            Me.OldValue = oldValue
         End Sub
 
-        Public ReadOnly Property Text As String
-        Public ReadOnly Property OldText As String
         Public ReadOnly Property Value As String
-        Public ReadOnly Property OldValue As String
 
     End Class
 
@@ -93,7 +87,6 @@ Namespace Telerik.Web.UI
             "window[f](s,{get_item:function(){return{get_value:function(){return o.value},get_text:function(){return o.text}}}," &
             "set_cancel:function(v){c=v}});if(c)s.selectedIndex=s.getAttribute('data-selected');return !c}"
 
-        Private _oldItem As RadComboBoxItem
         Friend ItemsChanged As Boolean
 
         Public Sub New()
@@ -189,14 +182,12 @@ Namespace Telerik.Web.UI
             Dim posted As RadComboBoxItem = Items.FindItemByValue(values.FirstOrDefault())
             Dim index As Integer = If(posted Is Nothing, -1, Items.IndexOf(posted))
             If index = ShownIndex Then Return False
-            _oldItem = SelectedItem
             SelectedIndex = index
             Return True
         End Function
 
         Public Sub RaisePostDataChangedEvent() Implements IPostBackDataHandler.RaisePostDataChangedEvent
-            Dim oldItem As RadComboBoxItem = If(_oldItem, New RadComboBoxItem())
-            RaiseEvent SelectedIndexChanged(Me, New RadComboBoxSelectedIndexChangedEventArgs(If(SelectedItem Is Nothing, "", SelectedItem.Text), oldItem.Text, SelectedValue, oldItem.Value))
+            RaiseEvent SelectedIndexChanged(Me, New RadComboBoxSelectedIndexChangedEventArgs(SelectedValue))
         End Sub
 
         Protected Overrides Sub OnPreRender(ByVal e As EventArgs)
