@@ -81,10 +81,14 @@ Public Class SearchTests
     Public Sub ColumnFiltersKeepTheRowsThatContainTheirText()
         Dim page As PageResponse = Open().Set("RadGrid1$Filter$SiteLocation", "AUS").Set("RadGrid1$Filter$Tag", "o").Post("RadGrid1", "Filter")
         Assert.Equal({"alpha-web", "desk-02"}, page.HostNames)
-        ' Filters on the port number, a date and the filter's own wildcard characters.
+        ' Filters on a number, on a date, and on the filter's own wildcard and quote characters.
         Assert.Equal({"beta-mail"}, page.Set("RadGrid1$Filter$SiteLocation", "").Set("RadGrid1$Filter$Tag", "").Set("RadGrid1$Filter$RemoteConnectionPortNumber", "25").Post("RadGrid1", "Filter").HostNames)
-        Assert.Empty(Open().Set("RadGrid1$Filter$HostName", "%").Post("RadGrid1", "Filter").HostNames)
-        Assert.Empty(Open().Set("RadGrid1$Filter$HostName", "a'[").Post("RadGrid1", "Filter").HostNames)
+        Assert.Equal({"alpha-db"}, Open().Set("RadGrid1$Filter$HeartbeatSuccess", "2026").Post("RadGrid1", "Filter").HostNames)
+        For Each text As String In {"%", "a'[*"}
+            page = Open().Set("RadGrid1$Filter$HostName", text).Post("RadGrid1", "Filter")
+            Assert.Contains("No records to display.", page.Html)
+            Assert.Contains("value=""" & Web.HttpUtility.HtmlAttributeEncode(text) & """", page.Html)
+        Next
     End Sub
 
 End Class
