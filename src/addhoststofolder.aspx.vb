@@ -21,12 +21,18 @@ Public Class hosts_addhoststofolder
         End Get
     End Property
 
+    ''' <summary>A command on a new connection to the database, with its parameters given as name and value pairs.</summary>
+    Private Shared Function NewCommand(ByVal sql As String, ByVal parameters As Object()) As SqliteCommand
+        Dim command As New SqliteCommand(sql, New SqliteConnection(ConfigurationManager.ConnectionStrings("Hosts").ConnectionString))
+        For index As Integer = 0 To parameters.Length - 1 Step 2
+            command.Parameters.AddWithValue(CStr(parameters(index)), parameters(index + 1))
+        Next
+        Return command
+    End Function
+
     ''' <summary>Runs a statement with its parameters, given as name and value pairs.</summary>
     Private Shared Sub Execute(ByVal sql As String, ByVal ParamArray parameters As Object())
-        Using connection As New SqliteConnection(ConfigurationManager.ConnectionStrings("Hosts").ConnectionString), command As New SqliteCommand(sql, connection)
-            For index As Integer = 0 To parameters.Length - 1 Step 2
-                command.Parameters.AddWithValue(CStr(parameters(index)), parameters(index + 1))
-            Next
+        Using command As SqliteCommand = NewCommand(sql, parameters), connection As SqliteConnection = command.Connection
             connection.Open()
             command.ExecuteNonQuery()
         End Using
@@ -35,13 +41,8 @@ Public Class hosts_addhoststofolder
     ''' <summary>Runs a query with its parameters, given as name and value pairs, and returns its rows.</summary>
     Private Shared Function GetTable(ByVal sql As String, ByVal ParamArray parameters As Object()) As DataTable
         Dim table As New DataTable()
-        Using connection As New SqliteConnection(ConfigurationManager.ConnectionStrings("Hosts").ConnectionString), command As New SqliteCommand(sql, connection)
-            For index As Integer = 0 To parameters.Length - 1 Step 2
-                command.Parameters.AddWithValue(CStr(parameters(index)), parameters(index + 1))
-            Next
-            Using adapter As New SqliteDataAdapter(command)
-                adapter.Fill(table)
-            End Using
+        Using command As SqliteCommand = NewCommand(sql, parameters), connection As SqliteConnection = command.Connection, adapter As New SqliteDataAdapter(command)
+            adapter.Fill(table)
         End Using
         Return table
     End Function
@@ -137,12 +138,13 @@ Public Class hosts_addhoststofolder
     Private Sub LoadGridLayout()
         Dim layout As DataTable = GetTable("SELECT PageSize, SortExpression, FilterExpression, ColumnFilters FROM GridLayouts WHERE UserName = @UserName", "@UserName", Context.User.Identity.Name)
         If layout.Rows.Count = 0 Then Return
-        SetPageSize(CInt(layout.Rows(0)("PageSize")))
-        For Each expression As String In CStr(layout.Rows(0)("SortExpression")).Split({", "}, StringSplitOptions.RemoveEmptyEntries)
+        Dim row As DataRow = layout.Rows(0)
+        SetPageSize(CInt(row("PageSize")))
+        For Each expression As String In CStr(row("SortExpression")).Split({", "}, StringSplitOptions.RemoveEmptyEntries)
             RadGrid1.MasterTableView.SortExpressions.AddSortExpression(expression)
         Next
-        RadGrid1.MasterTableView.FilterExpression = CStr(layout.Rows(0)("FilterExpression"))
-        For Each filter As String In CStr(layout.Rows(0)("ColumnFilters")).Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        RadGrid1.MasterTableView.FilterExpression = CStr(row("FilterExpression"))
+        For Each filter As String In CStr(row("ColumnFilters")).Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
             Dim column As GridColumn = RadGrid1.MasterTableView.Columns.FindByUniqueName(filter.Substring(0, filter.IndexOf("="c)))
             column.CurrentFilterValue = filter.Substring(filter.IndexOf("="c) + 1)
             column.CurrentFilterFunction = GridKnownFunction.Contains
