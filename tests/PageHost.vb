@@ -5,7 +5,7 @@
 Public Class PageHost
     Implements IDisposable
 
-    Private Shared ReadOnly Repository As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", ".."))
+    Private Shared ReadOnly Repository As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(PageHost).Assembly.Location), "..", ".."))
     Private ReadOnly _root As String = Path.Combine(Path.GetTempPath(), "addhoststofolder-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly _server As Process
     Public ReadOnly Url As String

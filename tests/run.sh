@@ -3,4 +3,4 @@
 set -e
 cd "$(dirname "$0")"
 dotnet build Tests.vbproj
-mono "$(dotnet nuget locals global-packages --list | sed 's/^[^:]*: //')xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" bin/Tests.dll -noshadow -parallel none
+timeout 1200 mono "$(dotnet nuget locals global-packages --list | sed 's/^[^:]*: //')xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" bin/Tests.dll -noshadow -noappdomain -parallel none
