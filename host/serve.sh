@@ -1,6 +1,6 @@
 #!/bin/bash
 # Serves the web application in ROOT (web.config, bin/, App_Data/) on 127.0.0.1:PORT through
-# nginx and fastcgi-mono-server4 (on PORT+1), until it is stopped.
+# nginx and fastcgi-mono-server4 (on PORT+1), until it is stopped or either server exits.
 # Usage: host/serve.sh PORT ROOT
 set -e
 port=$1
@@ -16,4 +16,5 @@ nginx -c "$run/nginx.conf" &
 web=$!
 trap 'kill $fastcgi $web 2>/dev/null; wait; rm -rf "$run"' EXIT
 trap 'exit 0' INT TERM
-wait
+# Either server exiting, as nginx does when PORT is taken, stops the other.
+wait -n

@@ -20,7 +20,7 @@ Public Class PageHost
         Execute(File.ReadAllText(Path.Combine(Repository, "src", "App_Data", "Hosts.sql")) & File.ReadAllText(Path.Combine(Repository, "tests", "TestData.sql")))
         Dim port As Integer = FreePort()
         Url = "http://127.0.0.1:" & port & "/hosts/addhoststofolder.aspx?FolderID=7"
-        _server = Process.Start(New ProcessStartInfo("bash", String.Join(" ", Path.Combine(Repository, "host", "serve.sh"), port, _root)) With {.UseShellExecute = False})
+        _server = Serve(port)
         ' The first request waits for Mono to start the application.
         For attempt As Integer = 1 To 120
             Dim response As PageResponse = PageResponse.Send(Url)
@@ -29,6 +29,11 @@ Public Class PageHost
         Next
         Throw New TimeoutException("The page did not answer at " & Url)
     End Sub
+
+    ''' <summary>Starts host/serve.sh on this copy of the application.</summary>
+    Public Function Serve(ByVal port As Integer) As Process
+        Return Process.Start(New ProcessStartInfo("bash", String.Join(" ", Path.Combine(Repository, "host", "serve.sh"), port, _root)) With {.UseShellExecute = False})
+    End Function
 
     ''' <summary>A loopback port that is free, with the next one free for the FastCGI server.</summary>
     Private Shared Function FreePort() As Integer

@@ -36,4 +36,18 @@ Public Class PageTests
         Assert.Contains("/images/yes.png", page.Html)
     End Sub
 
+    <Fact>
+    Public Sub HostStopsWhenItsPortIsTaken()
+        Dim listener As New Sockets.TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Try
+            Using server As Process = _host.Serve(CType(listener.LocalEndpoint, IPEndPoint).Port)
+                Assert.True(server.WaitForExit(60000))
+                Assert.NotEqual(0, server.ExitCode)
+            End Using
+        Finally
+            listener.Stop()
+        End Try
+    End Sub
+
 End Class
