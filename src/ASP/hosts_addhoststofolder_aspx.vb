@@ -407,7 +407,6 @@ Namespace ASP
 
         Public Sub __DataBind__control22(ByVal sender As Object, ByVal e As EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
-            Dim container As GridItem = CType(target.BindingContainer, GridItem)
             ' Page.Eval reads from the data item currently being bound, which here is the grid
             ' row.
             target.SetDataBoundString(0, Convert.ToString(Me.Eval("HostID"), CultureInfo.CurrentCulture))
@@ -501,7 +500,6 @@ Namespace ASP
 
         Public Sub __DataBind__control29(ByVal sender As Object, ByVal e As EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
-            Dim container As GridItem = CType(target.BindingContainer, GridItem)
             ' HTML-encoded so that host names containing markup characters show as text.
             target.SetDataBoundString(0, Convert.ToString(HttpUtility.HtmlEncode(Me.Eval("HostName")), CultureInfo.CurrentCulture))
         End Sub
@@ -547,7 +545,6 @@ Namespace ASP
 
         Public Sub __DataBind__control32(ByVal sender As Object, ByVal e As EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
-            Dim container As GridItem = CType(target.BindingContainer, GridItem)
             target.SetDataBoundString(0, Convert.ToString(HttpUtility.HtmlEncode(Me.Eval("SiteLocation")), CultureInfo.CurrentCulture))
         End Sub
 
@@ -585,7 +582,6 @@ Namespace ASP
 
         Public Sub __DataBind__control36(ByVal sender As Object, ByVal e As EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
-            Dim container As GridItem = CType(target.BindingContainer, GridItem)
             target.SetDataBoundString(0, Convert.ToString(HttpUtility.HtmlEncode(Me.Eval("RemoteConnectionPortNumber")), CultureInfo.CurrentCulture))
         End Sub
 
@@ -625,7 +621,6 @@ Namespace ASP
 
         Public Sub __DataBind__control40(ByVal sender As Object, ByVal e As EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
-            Dim container As GridItem = CType(target.BindingContainer, GridItem)
             target.SetDataBoundString(0, Convert.ToString(HttpUtility.HtmlEncode(Me.Eval("Tag")), CultureInfo.CurrentCulture))
         End Sub
 
@@ -663,7 +658,6 @@ Namespace ASP
 
         Public Sub __DataBind__control44(ByVal sender As Object, ByVal e As EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
-            Dim container As GridItem = CType(target.BindingContainer, GridItem)
             target.SetDataBoundString(0, Convert.ToString(HttpUtility.HtmlEncode(Me.Eval("HostType")), CultureInfo.CurrentCulture))
         End Sub
 
@@ -701,7 +695,6 @@ Namespace ASP
 
         Public Sub __DataBind__control48(ByVal sender As Object, ByVal e As EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
-            Dim container As GridItem = CType(target.BindingContainer, GridItem)
             target.SetDataBoundString(0, Convert.ToString(HttpUtility.HtmlEncode(Me.Eval("OperatingSystem")), CultureInfo.CurrentCulture))
         End Sub
 
