@@ -282,10 +282,10 @@ Namespace Telerik.Web.UI
                     Dim row As DataRowView = view(first + index)
                     item.DataItem = row
                     DataKeyValues(index) = MasterTableView.DataKeyNames.Select(Function(name) If(Convert.IsDBNull(row(name)), Nothing, row(name))).ToArray()
-                    Dim cells As Integer = 0
+                    Dim cellIndex As Integer = 0
                     For Each column As GridColumn In ShownColumns
-                        column.BindCell(item.Cells(cells), row)
-                        cells += 1
+                        column.BindCell(item.Cells(cellIndex), row)
+                        cellIndex += 1
                     Next
                     item.DataBind()
                 End If
